@@ -1,4 +1,3 @@
-Imports Productos
 Imports UtilidadesNet
 
 Partial Public Class FrmAlmacenBase
@@ -22,10 +21,14 @@ Partial Public Class FrmAlmacenBase
     ''' the form from them.
     ''' </summary>
     Public Sub New(ByVal Tipo As Integer, ByVal ancho As Double, ByVal alto As Double, ByVal titulo As String)
+        InitializeComponent()
         Me.ancho_Inicial = ancho
         Me.alto_Inicial = alto
 
         conn = New UtilidadesNet.ConexionNet(Globales.Conexion)
+        BD = conn
+        conexion = conn
+        util = Comprobaciones
         Globales.Directorio_FrameWork = Globales.Directorio + Globales.Fwk
 
         lanzarPrincipal()
@@ -55,7 +58,8 @@ Partial Public Class FrmAlmacenBase
 
         ' The colour scheme is looked up under the assembly name joined with the form's full type
         ' name.
-        Colorear = New UtilidadesNet.ColorearNet(Globales.Conexion, Globales.Directorio, Globales.Fwk, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name + Cadenas.Obtener(666) + Me.GetType().ToString())
+        Colorear = New UtilidadesNet.ColorearNet(Globales.Conexion, Globales.Directorio, Globales.Fwk, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name + SIGVC.MS(666) + Me.GetType().ToString())
+        Inicio = Colorear
         Colorear.ColorearFormulario(Me)
 
         ' The sizes passed in are the reference size for scaling. Afterwards they are overwritten
@@ -70,7 +74,7 @@ Partial Public Class FrmAlmacenBase
 
     Private Sub TraducirFormulario()
         ' Each translation replaces the shared Globales.TraducirIdioma.
-        If Globales.Idioma <> Cadenas.Obtener(669) Then
+        If Globales.Idioma <> SIGVC.MS(669) Then
             Globales.TraducirIdioma = New UtilidadesNet.IdiomasNet
             Globales.TraducirIdioma.TraducirFormulario(Globales.Conexion, Me)
 

@@ -1,5 +1,3 @@
-Imports UtilidadesVb
-Imports UtilidadesNetCompactV2017
 Imports Almacenes.DeclaracionesGlobales
 
 Partial Public Class FrmAlmacenBase
@@ -10,8 +8,9 @@ Partial Public Class FrmAlmacenBase
     End Sub
     Private Sub Iniciar()
 
+        CrearObjetos_Seccion()
         CargaFamilias()
-        CargaProductosAlmacen()
+        MuestraProductosSegunAlmacen()
         Dim c = Me.txtBuscarXNombre.Focus()
         Me.PanelFamilias.ColorFondoPanel = Inicio.ObtenerColorPadre
         Me.PanelProveedor.ColorFondoPanel = Inicio.ObtenerColorPadre
@@ -32,7 +31,7 @@ Partial Public Class FrmAlmacenBase
     End Sub
     Private Sub grid_Almacen_CellClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grid_Almacen.CellClick
         If e.RowIndex > -1 Then
-            LimpiaDatos()
+            NuevoProducto()
             Dim dgv As DataGridViewRow = grid_Almacen.Rows(e.RowIndex)
             Me.PanelIStock.Visible = True
             Me.lblProductoSel.Text = dgv.Cells(SIGVC.MS(3697)).Value
@@ -46,7 +45,7 @@ Partial Public Class FrmAlmacenBase
 
 #Region "Botones"
     Private Sub txt_GotFocus(sender As Object, e As EventArgs) Handles txtUnidades.GotFocus, txtPrecio.GotFocus, txtCoste.GotFocus, txtObservaciones.GotFocus, txtBuscarXNombre.GotFocus, txtBuscarXCodigo.GotFocus
-        txtFoco = sender
+        controlTeclado = sender
         sender.BackColor = Inicio.ObtenerColor_Foco
         Dim C = sender.SelectAll()
     End Sub
@@ -109,7 +108,7 @@ Partial Public Class FrmAlmacenBase
     End Function
 
     Private Sub txtDecimales_KeyPress(sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtUnidades.KeyPress, txtCoste.KeyPress, txtPrecio.KeyPress
-        e.KeyChar = textoNumericoDosDecimales(e.KeyChar, sender)
+        e.KeyChar = util.textoNumericoDosDecimales(e.KeyChar, sender)
         'es un decimal
         If sender.name() = txtUnidades.Name Then
             Select Case e.KeyChar
@@ -193,13 +192,13 @@ Partial Public Class FrmAlmacenBase
     End Sub
     Private Sub btnBuscarNombre_Click(sender As Object, e As EventArgs) Handles btnBuscarNombre.Click
         BuscaEnDatagrid(SIGVC.MS(3697), txtBuscarXNombre.Text)
-        MostrarInfoEnvio()
-        InicializaControlesIpulsatil()
+        AbrirGridBusquedas()
+        CerrarPanelIstock()
     End Sub
     Private Sub btnBuscarCodigo_Click(sender As Object, e As EventArgs) Handles btnBuscarCodigo.Click
         BuscaEnDatagrid(SIGVC.MS(5294), txtBuscarXCodigo.Text)
-        MostrarInfoEnvio()
-        InicializaControlesIpulsatil()
+        AbrirGridBusquedas()
+        CerrarPanelIstock()
     End Sub
     Private Sub CargaFamilias()
         'Carga todas las familias en la base de datos
@@ -217,7 +216,7 @@ Partial Public Class FrmAlmacenBase
         objpanel_Prov.Anchor = AnchorStyles.Bottom + AnchorStyles.Left + AnchorStyles.Right + AnchorStyles.Top
         objpanel_Prov.ColorBoton = Color.FromArgb(250, 250, 250)
         objpanel_Prov.Valor = Nothing
-        AddHandler objpanel_Prov.ClickBoton, AddressOf objComboTactil_ClickBoton
+        AddHandler objpanel_Prov.ClickBoton, AddressOf Panel_Seccion
         lstObjetosPaneles.Add(objpanel_Prov)
         contador = contador + 1
         While Drfamilias.Read
@@ -231,9 +230,9 @@ Partial Public Class FrmAlmacenBase
             objpanel_Prov.ColorMarcoBoton = Inicio.ObtenercolorHijo
             objpanel_Prov.Anchor = AnchorStyles.Bottom + AnchorStyles.Left + AnchorStyles.Right + AnchorStyles.Top
             objpanel_Prov.ColorBoton = Color.FromArgb(250, 250, 250)
-            Dim obtar As New objtactil(Drfamilias.Item(SIGVC.MS(5294)).ToString, Drfamilias.Item(SIGVC.MS(3697)).ToString)
+            Dim obtar As New DatosCategoria(Drfamilias.Item(SIGVC.MS(5294)).ToString, Drfamilias.Item(SIGVC.MS(3697)).ToString)
             objpanel_Prov.Valor = obtar
-            AddHandler objpanel_Prov.ClickBoton, AddressOf objComboTactil_ClickBoton
+            AddHandler objpanel_Prov.ClickBoton, AddressOf Panel_Seccion
             lstObjetosPaneles.Add(objpanel_Prov)
             contador = contador + 1
         End While

@@ -1,5 +1,4 @@
 Imports PanelTactil2017
-Imports Productos
 Imports UtilidadesNet
 
 Partial Class FrmAlmacenBase
@@ -100,8 +99,8 @@ Partial Class FrmAlmacenBase
             strCampoGrid = objValor.Codigo
         End If
 
-        ' The grid is filtered before the stock panel is hidden and the grid is shown.
-        Me.WhereCargarGrid_Buscar("CodArticulo", strCampoGrid)
+        ' The grid is filtered by the family code before the stock panel is hidden and the grid is shown.
+        Me.WhereCargarGrid_Buscar("CodFamilia", strCampoGrid)
         Me.CerrarPanelIstock()
         Me.AbrirGridBusquedas()
     End Sub
@@ -109,19 +108,37 @@ Partial Class FrmAlmacenBase
 
     Private Sub txtBuscarXCodigo_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtBuscarXCodigo.KeyPress
         If e.KeyChar = Convert.ToChar(Keys.Enter) Then
-            txtBuscarXCodigo_Click(sender, Nothing)
+            btnBuscarCodigo_Click(sender, Nothing)
         End If
     End Sub
 
     Private Sub txtBuscarXNombre_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtBuscarXNombre.KeyPress
         If e.KeyChar = Convert.ToChar(Keys.Enter) Then
-            txtBuscarXNombre_Click(sender, Nothing)
+            btnBuscarNombre_Click(sender, Nothing)
         End If
     End Sub
 
     Private Sub AbrirGridBusquedas()
         grid_Almacen.Visible = True
         lblGrid.Visible = True
+    End Sub
+
+    ''' <summary>The grid shows the products whose campo equals valor.</summary>
+    Private Sub WhereCargarGrid_Buscar(ByVal campo As String, ByVal valor As String)
+        grid_Almacen.DataSource = conexion.ConsultaBD_DataTable("SELECT * FROM Productos WHERE " & campo & " = ?", valor)
+    End Sub
+
+    ''' <summary>Records the stock movement, then reloads the grid.</summary>
+    Private Sub ActualizarConsultaBDyDatagrid()
+        ConfirmaOperacion()
+        MuestraProductosSegunAlmacen()
+    End Sub
+
+    ''' <summary>Forgets the picked product and clears the grid selection.</summary>
+    Private Sub ReiniciarSeleccion()
+        idProducto = 0
+        lblProductoSel.Text = ""
+        grid_Almacen.ClearSelection()
     End Sub
 
     ''' <summary>
