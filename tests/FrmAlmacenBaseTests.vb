@@ -42,21 +42,21 @@ Public Class FrmAlmacenBaseTests
     End Sub
 
     ''' <summary>Opens the form as the example does. Its Load stops where CargaFamilias needs its hidden SQL.</summary>
-    Private Function Abrir(Optional idioma As String = "", Optional ancho As Double = 1024, Optional alto As Double = 768) As FrmAlmacenBase
+    Private Sub Abrir(Optional idioma As String = "", Optional ancho As Double = 1024, Optional alto As Double = 768)
         Globales.Idioma = idioma
         f = New FrmAlmacenBase(TiposAlmacen.Almacenes, ancho, alto, "Almacén")
         f.Show()
         Application.DoEvents()
         Assert.That(errores.Single().StackTrace, Does.Contain("CargaFamilias"))
         errores.Clear()
-        Return f
-    End Function
+    End Sub
 
     ''' <summary>Delivers a key to a control as the X11 driver does: there is no window manager under Xvfb to give the form the keyboard.</summary>
     Private Sub Pulsar(control As Control, tecla As Keys, Optional caracter As Char = Nothing)
         Dim procedimiento = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
-        For Each m In {Message.Create(control.Handle, &H100, CType(tecla, IntPtr), IntPtr.Zero), Message.Create(control.Handle, &H102, CType(AscW(caracter), IntPtr), IntPtr.Zero)}
-            If m.Msg = &H102 AndAlso caracter = Nothing Then Exit For
+        Dim mensajes As New List(Of Message) From {Message.Create(control.Handle, &H100, CType(tecla, IntPtr), IntPtr.Zero)}
+        If caracter <> Nothing Then mensajes.Add(Message.Create(control.Handle, &H102, CType(AscW(caracter), IntPtr), IntPtr.Zero))
+        For Each m In mensajes
             If Not control.PreProcessMessage(m) Then procedimiento.Invoke(control, {m})
         Next
         Application.DoEvents()
@@ -138,9 +138,10 @@ Public Class FrmAlmacenBaseTests
         Teclas("A", "B", "No", "Sp", "C")
         Assert.That(f.txtObservaciones.Text, [Is].EqualTo("A C"))
 
+        Dim separador = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
         f.txtCoste.Focus()
-        Teclas("1", Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, "2", "5", "7", "X")
-        Assert.That(f.txtCoste.Text, [Is].EqualTo("1" & Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator & "25"))
+        Teclas("1", separador, "2", "5", "7", "X")
+        Assert.That(f.txtCoste.Text, [Is].EqualTo("1" & separador & "25"))
     End Sub
 
     <Test>
