@@ -1,6 +1,6 @@
 #!/usr/bin/env bash
 # Starts the example host, which opens FrmAlmacenBase on the MariaDB database (after ./test.sh has
-# installed, loaded and built). Arguments go to the example: 4 offers to begin an inventory.
+# installed, loaded and built). Arguments go to the example: its first is tipoInventario.
 set -euo pipefail
 cd "$(dirname "$0")"
 [ "$(id -u)" = 0 ] && sudo="" || sudo=sudo

@@ -1,5 +1,5 @@
 ' The host's part: sets what Almacenes reads and opens its form.
-' Usage: mono Ejemplo.exe [tipoInventario]   (4 offers to begin an inventory)
+' Usage: mono Ejemplo.exe [tipoInventario]   (4 is the start of an inventory)
 Imports System.Configuration
 Imports Almacenes
 

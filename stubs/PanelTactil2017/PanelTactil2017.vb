@@ -87,8 +87,6 @@ Public Class ObjetoPanel
         End Set
     End Property
 
-
-
     Protected Overrides Sub OnClick(ByVal e As EventArgs)
         MyBase.OnClick(e)
         RaiseEvent ClickBoton(Me, Me)
