@@ -81,14 +81,14 @@ Partial Public Class FrmAlmacenBase
         End If
     End Sub
 
-    Private Sub FrmMantenimientoBase_ResizeBegin(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeBegin
+    Private Sub FrmAlmacenBase_ResizeBegin(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeBegin
 
     End Sub
 
-    Private Sub FrmMantenimientoBase_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
+    Private Sub FrmAlmacenBase_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
     End Sub
 
-    Private Sub FrmMantenimientoBase_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub FrmAlmacenBase_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
     End Sub
 
     Private Sub TmrIdiomas_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TmrIdiomas.Tick

@@ -71,7 +71,7 @@ Partial Class FrmAlmacenBase
 
             ' Each family button carries its CodFam as Codigo, and Panel_ClickBoton filters the
             ' grid by that value.
-            Dim obj As New DatosArticulo(objReg("CodFam").ToString, objReg("Descripcion").ToString, _
+            Dim obj As New DatosFamilia(objReg("CodFam").ToString, objReg("Descripcion").ToString, _
                                          objReg("ColorBoton").ToString)
 
             Me.objpanel_Secc.Valor = obj
@@ -95,7 +95,7 @@ Partial Class FrmAlmacenBase
         If varObjeto.Valor Is Nothing Then
             strCampoGrid = "Sin Identificar"
         Else
-            Dim objValor As DatosArticulo = varObjeto.Valor
+            Dim objValor As DatosFamilia = varObjeto.Valor
             strCampoGrid = objValor.Codigo
         End If
 
@@ -181,7 +181,7 @@ Partial Class FrmAlmacenBase
     End Sub
 
 
-    Private Sub frmReg_Prod_Enfermedad_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub FrmAlmacenBase_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyValue = Keys.F12 Then
             btnAceptar_Click(sender, Nothing)
             e.Handled = True
@@ -192,7 +192,7 @@ Partial Class FrmAlmacenBase
     ''' One handler covers the four entry boxes, so F12 confirms from any of them. Handled keeps the
     ''' key out of the box.
     ''' </summary>
-    Private Sub txtUnidades_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtUnidades.KeyDown, txtObservaciones.KeyDown, txtPrecio.KeyDown, txtCoste.KeyDown
+    Private Sub txt_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtUnidades.KeyDown, txtObservaciones.KeyDown, txtPrecio.KeyDown, txtCoste.KeyDown
         If e.KeyValue = Keys.F12 Then
             btnAceptar_Click(sender, Nothing)
             e.Handled = True
@@ -228,7 +228,7 @@ Partial Class FrmAlmacenBase
     ''' <summary>
     ''' All on-screen keyboard buttons share this handler. Each button's Tag holds what it types.
     ''' </summary>
-    Private Sub bt_0_Click(sender As System.Object, e As System.EventArgs) Handles bt_8.Click, Button24.Click, bt_9.Click, Button25.Click, bt_6.Click, Button26.Click, bt_5.Click, Button27.Click, bt_4.Click, Button28.Click, bt_1.Click, bt_2.Click, bt_3.Click, bt_7.Click, Button32.Click, bt_0.Click, Button33.Click, bt_ce.Click, Button11.Click, Button13.Click, Button10.Click, Button14.Click, Button9.Click, Button15.Click, Button16.Click, Button17.Click, Button5.Click, Button2.Click, Button21.Click, Button22.Click, Button34.Click, Button35.Click, Button36.Click, Button23.Click, Button29.Click, Button30.Click, Button31.Click, Button12.Click, Button8.Click, Button7.Click, Button6.Click, Button18.Click, Button19.Click, Button20.Click
+    Private Sub Teclado_Click(sender As System.Object, e As System.EventArgs) Handles bt_8.Click, Button24.Click, bt_9.Click, Button25.Click, bt_6.Click, Button26.Click, bt_5.Click, Button27.Click, bt_4.Click, Button28.Click, bt_1.Click, bt_2.Click, bt_3.Click, bt_7.Click, Button32.Click, bt_0.Click, Button33.Click, bt_ce.Click, Button11.Click, Button13.Click, Button10.Click, Button14.Click, Button9.Click, Button15.Click, Button16.Click, Button17.Click, Button5.Click, Button2.Click, Button21.Click, Button22.Click, Button34.Click, Button35.Click, Button36.Click, Button23.Click, Button29.Click, Button30.Click, Button31.Click, Button12.Click, Button8.Click, Button7.Click, Button6.Click, Button18.Click, Button19.Click, Button20.Click
         Me.EscribirTeclado(sender)
     End Sub
 
@@ -359,7 +359,7 @@ Partial Class FrmAlmacenBase
     ''' <summary>
     ''' Read-only after construction; ColorBoton keeps the raw text of the database field.
     ''' </summary>
-    Private Class DatosArticulo
+    Private Class DatosFamilia
         Private _codigo As String
         Private _descripcion As String
         Private _colorBoton As String
