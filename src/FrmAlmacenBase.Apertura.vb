@@ -64,7 +64,7 @@ Partial Public Class FrmAlmacenBase
 
         ' The sizes passed in are the reference size for scaling. Afterwards they are overwritten
         ' with the form's actual size.
-        Globales.TamanyosBotones.CambiarTamaño(CType(Me, Windows.Forms.Form), CDbl(Me.Width), CDbl(Me.Height), ancho_Inicial, alto_Inicial, False)
+        Globales.TamanyosBotones.CambiarTamaño(Me, Me.Width, Me.Height, ancho_Inicial, alto_Inicial, False)
         ancho_Inicial = Me.Width
         alto_Inicial = Me.Height
 

@@ -12,13 +12,11 @@ Partial Class FrmAlmacenBase
 
     ''' <summary>Ventana para la Creación de Objeto en Panel Táctil de Secciones</summary>
     Private Sub Panel_Seccion(ByVal sender As Object, ByVal e As ObjetoPanel)
-        Dim varObjeto As New ObjetoPanel
-        varObjeto = e
         Dim strCampoGrid As String
-        If varObjeto.Valor Is Nothing Then
+        If e.Valor Is Nothing Then
             strCampoGrid = "Sin Identificar"
         Else
-            Dim objValor As DatosCategoria = varObjeto.Valor
+            Dim objValor As DatosCategoria = e.Valor
             strCampoGrid = objValor.Codigo
         End If
 
@@ -81,21 +79,17 @@ Partial Class FrmAlmacenBase
             intIndice = intIndice + 1
         Loop
 
-        Dim mn As New MonthCalendar
-
         Me.PanelFamilias.MostrarLista(c)
     End Sub
 
     ''' <summary>Ventana para la Creación de Objeto en Panel Táctil de Productos</summary>
     Private Sub Panel_ClickBoton(ByVal sender As Object, ByVal e As ObjetoPanel)
-        Dim varObjeto As New ObjetoPanel
-        varObjeto = e
         Dim strCampoGrid As String
         ' Valor is Nothing only for the "¿?" button.
-        If varObjeto.Valor Is Nothing Then
+        If e.Valor Is Nothing Then
             strCampoGrid = "Sin Identificar"
         Else
-            Dim objValor As DatosFamilia = varObjeto.Valor
+            Dim objValor As DatosFamilia = e.Valor
             strCampoGrid = objValor.Codigo
         End If
 
@@ -160,8 +154,7 @@ Partial Class FrmAlmacenBase
             ActualizarConsultaBDyDatagrid()
             ReiniciarSeleccion()
             CerrarPanelIstock()
-            ' The result of Focus is not used; the assignment only calls it.
-            Dim x As Boolean = txtBuscarXNombre.Focus
+            txtBuscarXNombre.Focus()
         End If
     End Sub
 
@@ -297,26 +290,25 @@ Partial Class FrmAlmacenBase
         ' Nothing is written unless the warning dialog returns OK.
         If f.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
-            Dim lCodigoInventario As Long = 0
             Dim consulta As String
             ' The description embeds today's date in the current culture's short format, so the
             ' text depends on regional settings.
             consulta = "INSERT INTO Inventario(CodInventario, Descripcion, Observaciones, GenerarInv, BorrarStock) VALUES(" & _
             10 & ",'Inventario " & Date.Now.ToShortDateString & "',' ', False, True)"
 
-            lCodigoInventario = conexion.GrabacionBD(consulta)
+            conexion.GrabacionBD(consulta)
 
             ' FechaCreacion is written as a culture-formatted short date string.
             consulta = "INSERT INTO Pedido(Descripcion, CodTipoPedido, Tipo, FechaCreacion, Observaciones) VALUES('Inventario de Stock', 3, -1, '" & _
              Date.Now.ToShortDateString & "', '')"
 
-            lCodigoInventario = conexion.GrabacionBD(consulta)
+            conexion.GrabacionBD(consulta)
 
             Dim sql As String
             sql = "Update Parametros"
             ' After both inserts, the database state in Parametros is set to "V1.0".
             sql += " Set DetalleEstadoActualBaseDatos='" & "V1.0" & "'"
-            Dim z As Integer = Me.conexion.Update_BD_Local("Parametros", sql, "", False, "", False, "", "", "", -1)
+            Me.conexion.Update_BD_Local("Parametros", sql, "", False, "", False, "", "", "", -1)
 
             ' Clears the entry boxes so counting starts from empty fields.
             Me.NuevoProducto()

@@ -11,7 +11,7 @@ Partial Public Class FrmAlmacenBase
         CrearObjetos_Seccion()
         CargaFamilias()
         MuestraProductosSegunAlmacen()
-        Dim c = Me.txtBuscarXNombre.Focus()
+        Me.txtBuscarXNombre.Focus()
         Me.PanelFamilias.ColorFondoPanel = Inicio.ObtenerColorPadre
         Me.PanelProveedor.ColorFondoPanel = Inicio.ObtenerColorPadre
         Me.PanelFamilias.ColorLabelAccionPanel = Inicio.ObtenerColorFondoBoton
@@ -47,7 +47,7 @@ Partial Public Class FrmAlmacenBase
     Private Sub txt_GotFocus(sender As Object, e As EventArgs) Handles txtUnidades.GotFocus, txtPrecio.GotFocus, txtCoste.GotFocus, txtObservaciones.GotFocus, txtBuscarXNombre.GotFocus, txtBuscarXCodigo.GotFocus
         controlTeclado = sender
         sender.BackColor = Inicio.ObtenerColor_Foco
-        Dim C = sender.SelectAll()
+        sender.SelectAll()
     End Sub
 
     Private Sub txt_LostFocus(sender As Object, e As EventArgs) Handles txtUnidades.LostFocus, txtPrecio.LostFocus, txtCoste.LostFocus, txtObservaciones.LostFocus, txtBuscarXNombre.LostFocus, txtBuscarXCodigo.LostFocus
@@ -87,7 +87,7 @@ Partial Public Class FrmAlmacenBase
         sql2 = sql2 & SIGVC.MS(3874) & txtPrecio.Text & SIGVC.MS(3806)
 
         BD.Insert_BD_Local(SIGVC.MS(3962), sql, "", False, "")
-        Dim idu As Integer = BD.Update_BD_Local(SIGVC.MS(3991), sql2, "", False, consulta, False, "", "", "", -1)
+        BD.Update_BD_Local(SIGVC.MS(3991), sql2, "", False, consulta, False, "", "", "", -1)
 
         TmrConfirmacion.Enabled = True
         lblConfirmacion.BackColor = Inicio.ObtenerColor_Resalto
@@ -113,12 +113,12 @@ Partial Public Class FrmAlmacenBase
         If sender.name() = txtUnidades.Name Then
             Select Case e.KeyChar
                 Case Convert.ToChar(13)
-                    Dim c = txtCoste.Focus()
+                    txtCoste.Focus()
             End Select
         ElseIf sender.name() = txtCoste.Name Then
             Select Case e.KeyChar
                 Case Convert.ToChar(13)
-                    Dim c = txtPrecio.Focus()
+                    txtPrecio.Focus()
             End Select
         Else
             Select Case e.KeyChar
@@ -137,19 +137,19 @@ Partial Public Class FrmAlmacenBase
                     If txtPrecio.Text.Length > 0 Then
                         ComprobacionObligatorios = True
                     Else
-                        Dim m = MsgBox(SIGVC.MS(4115), MsgBoxStyle.Information, SIGVC.MS(4178))
-                        Dim v = Me.txtPrecio.Focus()
+                        MsgBox(SIGVC.MS(4115), MsgBoxStyle.Information, SIGVC.MS(4178))
+                        Me.txtPrecio.Focus()
                     End If
                 Else
-                    Dim m = MsgBox(SIGVC.MS(4203), MsgBoxStyle.Information, SIGVC.MS(4264))
+                    MsgBox(SIGVC.MS(4203), MsgBoxStyle.Information, SIGVC.MS(4264))
                     txtCoste.Focus()
                 End If
             Else
-                Dim m = MsgBox(SIGVC.MS(4287), MsgBoxStyle.Information, SIGVC.MS(4356))
+                MsgBox(SIGVC.MS(4287), MsgBoxStyle.Information, SIGVC.MS(4356))
                 txtUnidades.Focus()
             End If
         Else
-            Dim m = MsgBox(SIGVC.MS(4385), MsgBoxStyle.Information)
+            MsgBox(SIGVC.MS(4385), MsgBoxStyle.Information)
         End If
     End Function
 
@@ -236,7 +236,6 @@ Partial Public Class FrmAlmacenBase
             lstObjetosPaneles.Add(objpanel_Prov)
             contador = contador + 1
         End While
-        Dim ff As New MonthCalendar
         PanelProveedor.MostrarLista(lstObjetosPaneles)
     End Sub
 End Class
