@@ -247,9 +247,9 @@ Partial Class FrmAlmacenBase
             ' 32) are mapped.
             If boton.Tag.Length > 1 Then
                 If boton.Tag = "No" Then
-                    iKeyAsc = 8 ' Borrar
+                    iKeyAsc = Keys.Back
                 ElseIf boton.Tag = "Sp" Then
-                    iKeyAsc = 32 ' Espace
+                    iKeyAsc = Keys.Space
                 End If
             Else
 
@@ -273,9 +273,9 @@ Partial Class FrmAlmacenBase
             If Not controlTeclado.ReadOnly Then
                 ' Backspace on empty text does nothing, Enter (13) is never typed, and a read-only
                 ' box ignores every key.
-                If iKeyAsc = 8 And Len(controlTeclado.Text) > 0 Then
+                If iKeyAsc = Keys.Back And Len(controlTeclado.Text) > 0 Then
                     controlTeclado.Text = controlTeclado.Text.Substring(0, Len(controlTeclado.Text) - 1)
-                ElseIf iKeyAsc <> 8 And iKeyAsc <> 13 Then
+                ElseIf iKeyAsc <> Keys.Back And iKeyAsc <> Keys.Enter Then
                     controlTeclado.Text = controlTeclado.Text & Chr(iKeyAsc)
                 End If
             End If

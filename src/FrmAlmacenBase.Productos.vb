@@ -112,17 +112,17 @@ Partial Public Class FrmAlmacenBase
         'es un decimal
         If sender.name() = txtUnidades.Name Then
             Select Case e.KeyChar
-                Case Convert.ToChar(13)
+                Case Convert.ToChar(Keys.Enter)
                     txtCoste.Focus()
             End Select
         ElseIf sender.name() = txtCoste.Name Then
             Select Case e.KeyChar
-                Case Convert.ToChar(13)
+                Case Convert.ToChar(Keys.Enter)
                     txtPrecio.Focus()
             End Select
         Else
             Select Case e.KeyChar
-                Case Convert.ToChar(13)
+                Case Convert.ToChar(Keys.Enter)
                     txtObservaciones.Focus()
             End Select
 
