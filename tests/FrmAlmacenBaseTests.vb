@@ -73,7 +73,7 @@ Public Class FrmAlmacenBaseTests
     End Function
 
     <Test>
-    Public Sub J1_AbreConTituloColoresTamañoYTraduccion()
+    Public Sub AbreConTituloColoresTamañoYTraduccion()
         Abrir()
         Assert.That(f.lblTitulo.Text, [Is].EqualTo("Almacén"))
         Assert.That(f.BackColor, [Is].EqualTo(Opaco(3100527)))
@@ -90,7 +90,7 @@ Public Class FrmAlmacenBaseTests
     End Sub
 
     <Test>
-    Public Sub J2_UnaFamiliaMuestraSoloSusProductos()
+    Public Sub UnaFamiliaMuestraSoloSusProductos()
         Abrir()
         Dim botones = f.PanelFamilias.Controls.Cast(Of ObjetoPanel)().ToList()
         Assert.That(botones.Select(Function(b) b.TextoBoton), [Is].EqualTo({"¿?", "Bebidas", "Conservas", "Limpieza"}))
@@ -110,13 +110,13 @@ Public Class FrmAlmacenBaseTests
     End Sub
 
     <Test>
-    Public Sub J7_AceptarSinProductoOSinUnidadesAvisaYNoGraba()
+    Public Sub AceptarSinProductoOSinUnidadesAvisaYNoGraba()
         Abrir()
         f.txtBuscarXNombre.Focus()
         Pulsar(f.txtBuscarXNombre, Keys.F12)
         Assert.That(dialogos, [Is].EqualTo(1))
 
-        ' J6 puts the picked product here, from a column whose name is hidden.
+        ' Picking a product in the grid puts it here, from a column whose name is hidden.
         f.PanelIStock.Visible = True
         f.lblProductoSel.Text = "Agua 1,5 l"
         f.txtCoste.Text = "0.18"
@@ -130,7 +130,7 @@ Public Class FrmAlmacenBaseTests
     End Sub
 
     <Test>
-    Public Sub J8_ElTecladoEscribeEnLaCajaConFoco()
+    Public Sub ElTecladoEscribeEnLaCajaConFoco()
         Abrir()
         f.PanelIStock.Visible = True
         f.txtObservaciones.Text = "viejo"
@@ -145,7 +145,7 @@ Public Class FrmAlmacenBaseTests
     End Sub
 
     <Test>
-    Public Sub J9_EnterRecorreLasCajasYLasUnidadesRechazanLetras()
+    Public Sub EnterRecorreLasCajasYLasUnidadesRechazanLetras()
         Abrir()
         f.PanelIStock.Visible = True
         f.txtUnidades.Focus()
@@ -163,7 +163,7 @@ Public Class FrmAlmacenBaseTests
     End Sub
 
     <Test>
-    Public Sub J10_ComenzarInventarioGrabaSoloConAceptar()
+    Public Sub ComenzarInventarioGrabaSoloConAceptar()
         DeclaracionesGlobales.tipoInventario = 4
         Abrir()
         ' Iniciar shows this button for tipoInventario 4 after CargaFamilias, which stops first.
@@ -187,7 +187,7 @@ Public Class FrmAlmacenBaseTests
     End Sub
 
     <Test>
-    Public Sub J11_SalirCierraElFormulario()
+    Public Sub SalirCierraElFormulario()
         Abrir()
         f.bt_salir.PerformClick()
         Assert.That(f.IsDisposed, [Is].True)
